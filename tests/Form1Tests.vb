@@ -66,11 +66,10 @@ Public Class Form1Tests
             New Object() {PlatformID.Win32NT, 10, 0, "Onbekend"},
             New Object() {PlatformID.WinCE, 5, 0, "Windows CE"},
             New Object() {PlatformID.MacOSX, 10, 0, Nothing}}
-        Dim names(cases.Length - 1) As String
+        Dim names As New List(Of String)
         Using form As New Form1()
-            For i = 0 To cases.Length - 1
-                Dim c = cases(i)
-                WithOS(c(0), New Version(c(1), c(2)), "", Sub() names(i) = form.GetOSVersion())
+            For Each c In cases
+                WithOS(c(0), New Version(c(1), c(2)), "", Sub() names.Add(form.GetOSVersion()))
             Next
         End Using
         Assert.Equal(cases.Select(Function(c) CStr(c(3))), names)
